@@ -1,0 +1,81 @@
+''' <summary>
+''' Fenêtre principale : l'éditeur du programme ISO et le menu qui ouvre les autres fiches.
+''' Les fiches se passent leurs valeurs par les variables publiques de ModuleFastISO.
+''' </summary>
+Public Class frmFastISO
+
+    '****************************************************************************
+    '*   Démarrage de FastISO                                                    *
+    '****************************************************************************
+
+    <STAThread()> _
+    Public Shared Sub Main(ByVal sArguments() As String)
+        ' fichier ISO éventuellement donné sur la ligne de commande
+        If sArguments.Length > 0 Then sArgumentLigneCommande = sArguments(0)
+        Application.Run(New frmFastISO)
+    End Sub
+
+    Private Sub frmFastISO_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' répertoire de FastISO.exe, où se trouvent les dossiers Machines, Gravure et Aide
+        sRepertoireInstallation = IO.Path.GetDirectoryName(GetType(frmFastISO).Assembly.Location)
+        ' ouverture du fichier donné sur la ligne de commande
+        If sArgumentLigneCommande <> "" AndAlso IO.File.Exists(sArgumentLigneCommande) Then
+            txtProgrammeISO.Text = IO.File.ReadAllText(sArgumentLigneCommande)
+        End If
+    End Sub
+
+    Private Sub frmFastISO_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' choix de la machine au démarrage
+        ChoisirMachine()
+    End Sub
+
+    '****************************************************************************
+    '*   Menus                                                                   *
+    '****************************************************************************
+
+    Private Sub mnuMachine_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMachine.Click
+        ChoisirMachine()
+    End Sub
+
+    Private Sub mnuVerifier_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVerifier.Click
+        sProgrammeISO = txtProgrammeISO.Text
+        MontrerFiche(New frmFastVerif)
+    End Sub
+
+    Private Sub mnuGravISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGravISO.Click
+        MontrerFiche(New frmGravISO)
+        If sProgrammeGravISO <> "" Then txtProgrammeISO.SelectedText = sProgrammeGravISO
+    End Sub
+
+    Private Sub mnuTailleISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTailleISO.Click
+        MontrerFiche(New frmTailleISO)
+        If sProgrammeTailleISO <> "" Then txtProgrammeISO.SelectedText = sProgrammeTailleISO
+    End Sub
+
+    Private Sub mnuOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOptions.Click
+        MontrerFiche(New frmFastOptions)
+    End Sub
+
+    '****************************************************************************
+    '*   Sous-programmes                                                         *
+    '****************************************************************************
+
+    ''' <summary>
+    ''' Montre une fiche en modal puis la libère. Sous Mono, une fiche modale qui se cache (Hide)
+    ''' au lieu de se fermer laisse la fenêtre principale désactivée : elle est réactivée ici.
+    ''' </summary>
+    Private Sub MontrerFiche(ByVal fmFiche As Form)
+        fmFiche.ShowDialog(Me)
+        fmFiche.Dispose()
+        Me.Enabled = True
+    End Sub
+
+    Private Sub ChoisirMachine()
+        MontrerFiche(New frmFastMac)
+        If sNomMachine <> "" Then
+            Me.Text = "FastISO - " & sNomMachine
+            mnuVerifier.Enabled = True
+        End If
+    End Sub
+
+End Class
