@@ -54,6 +54,12 @@ Public Class frmFastISO
 
     Private Sub mnuOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOptions.Click
         MontrerFiche(New frmFastOptions)
+        ' code ISO en majuscules dans l'éditeur quand l'option est choisie
+        If blnForcerMajuscules Then
+            txtProgrammeISO.CharacterCasing = CharacterCasing.Upper
+        Else
+            txtProgrammeISO.CharacterCasing = CharacterCasing.Normal
+        End If
     End Sub
 
     '****************************************************************************
