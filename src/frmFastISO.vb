@@ -81,7 +81,60 @@ Public Class frmFastISO
         If sNomMachine <> "" Then
             Me.Text = "FastISO - " & sNomMachine
             mnuVerifier.Enabled = True
+            ChargerCommandes()
         End If
     End Sub
+
+    ''' <summary>
+    ''' Remplit le menu Commandes avec les lignes du fichier machine qui suivent son nom : le code
+    ''' ISO puis les lettres des adresses qu'il prend (G1 X Y Z F).
+    ''' </summary>
+    Private Sub ChargerCommandes()
+        Dim sLignes() As String = IO.File.ReadAllLines(sFichierMachine)
+        Dim i As Integer
+        mnuCommandes.DropDownItems.Clear()
+        For i = 1 To UBound(sLignes)
+            mnuCommandes.DropDownItems.Add(sLignes(i), Nothing, AddressOf mnuCommande_Click)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Ecrit un bloc de la commande choisie au curseur de l'éditeur : le code ISO, puis chaque
+    ''' adresse suivie de la valeur saisie. "//" (Annuler) abandonne la commande, une valeur vide
+    ''' omet l'adresse.
+    ''' </summary>
+    Private Sub mnuCommande_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim sMots() As String = Split(Trim(CType(sender, ToolStripItem).Text), " ")
+        Dim sCode As String = sMots(0)
+        Dim sBloc As String = sCode
+        Dim sValeur As String
+        Dim i As Integer
+        ' page d'aide de la commande, si le dossier Aide en a une
+        If IO.File.Exists(sRepertoireInstallation & "\Aide\" & sCode & ".htm") Then
+            sAide = sCode & ".htm"
+        Else
+            sAide = ""
+        End If
+        For i = 1 To UBound(sMots)
+            sValeur = SaisirValeur("Valeur de l'adresse " & sMots(i) & " de la commande " & sCode & " :")
+            If sValeur = "//" Then Exit Sub
+            If sValeur <> "" Then sBloc = sBloc & " " & sMots(i) & sValeur
+        Next
+        ' nom ou numéro du point, en commentaire, pour G1, G2 et G3
+        If blnDemandeNomPoint And (sCode = "G1" Or sCode = "G2" Or sCode = "G3") Then
+            sValeur = SaisirValeur("Nom ou numéro du point de la commande " & sCode & " :")
+            If sValeur = "//" Then Exit Sub
+            If sValeur <> "" Then sBloc = sBloc & " (" & sValeur & ")"
+        End If
+        If blnForcerMajuscules Then sBloc = UCase(sBloc)
+        txtProgrammeISO.SelectedText = sBloc & sCRLF
+    End Sub
+
+    Private Function SaisirValeur(ByVal sMessage As String) As String
+        Dim fmSaisie As New frmFastSaisieValeur
+        fmSaisie.lblSaisie.Text = sMessage
+        MontrerFiche(fmSaisie)
+        SaisirValeur = fmSaisie.tbSaisie.Text
+    End Function
 
 End Class
