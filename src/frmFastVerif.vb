@@ -31,6 +31,7 @@ Public Class frmFastVerif
         If IO.File.Exists(sNomFichierVerif) = True Then
             lblNomFichier.Text = sNomFichierVerif
         Else
+            sNomFichierVerif = ""
             MessageBox.Show("Pas de fichier de vérification disponible pour cette machine !", "Erreur", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Me.Hide()
         End If
@@ -348,10 +349,10 @@ Public Class frmFastVerif
                             j = i
                             Do
                                 j = j + 1
-                            Loop Until Mid(ChaineTemp, j, 1) = ")" Or j = Len(ChaineTemp)
-                            ' An unclosed ( runs to the end of the text and cancels the whole
-                            ' check.
-                            If j = Len(ChaineTemp) And Mid(ChaineTemp, j, 1) <> ")" Then
+                            Loop Until Mid(ChaineTemp, j, 1) = ")" Or j >= Len(ChaineTemp)
+                            ' An unclosed ( runs to the end of the text, or stands last, and
+                            ' cancels the whole check.
+                            If j >= Len(ChaineTemp) And Mid(ChaineTemp, j, 1) <> ")" Then
                                 ChainePreviousTemp = "Le programme ISO à vérifier comporte un" & sCRLF
                                 ChainePreviousTemp = ChainePreviousTemp & "commentaire commençant par le caractère (" & sCRLF
                                 ChainePreviousTemp = ChainePreviousTemp & "qui ne se termine pas par un caractère )."
@@ -644,13 +645,12 @@ Public Class frmFastVerif
         Do  'Avec stop 0 la recherche continue
             i = CherchAvAp(i, avap, texte, atrouver)
 
-            ' A match that ends on the last character has no following character to test, so it is
-            ' reported as 0, the same as no match.
-            If i = 0 Or i + Len(atrouver) > Len(texte) Then  ' = 0 jamais trouvé
+            If i = 0 Then  ' = 0 jamais trouvé
                 stopBoucle = 1  'Le texte n'est pas trouvé
                 ChercherAvAp = 0  'Dans ce cas ChercherAvAp = 0
 
-            ElseIf InStr(1, "0123456789", Mid(texte, i + Len(atrouver), 1)) = 0 Then
+            ' A match that ends on the last character has no following digit, so it counts.
+            ElseIf i + Len(atrouver) > Len(texte) OrElse InStr(1, "0123456789", Mid(texte, i + Len(atrouver), 1)) = 0 Then
                 stopBoucle = 1  'Le texte est trouvé alors ARRET
                 ChercherAvAp = i  'et ChercherAvAp = à la position de la découverte du premier caractère
             Else
