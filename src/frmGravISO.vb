@@ -662,6 +662,7 @@ Public Class frmGravISO
                                     ErreurMessage = ErreurMessage & "caractère <" & LTrim(Str(m - 1)) & "> : "
                                     ErreurMessage = ErreurMessage & "Fin de ligne non valide." & sCRLF
                                     ErreurMessage = ErreurMessage & """#"" attendu." & sCRLF
+                                    sortie_boucle = 1
                                 End If
                             End If
                         End If

@@ -1,7 +1,8 @@
 Public Class frmGravIsoErreur
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
-        ' Hiding instead of closing leaves the form undisposed, so it can be shown again.
-        Me.Hide()
+        ' Setting DialogResult ends ShowDialog and leaves the form undisposed, so it can be shown
+        ' again. Hide alone, under Mono, leaves GravISO disabled.
+        Me.DialogResult = DialogResult.OK
     End Sub
 End Class

@@ -45,6 +45,15 @@ Public Class Dialogues
                End Sub
     End Function
 
+    ''' <summary>Réponse à une boîte d'ouverture de fichier : le chemin donné, puis Ouvrir.</summary>
+    Public Shared Function Fichier(ByVal dlgFichier As Func(Of FileDialog), ByVal sChemin As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim champ As Func(Of String, Object) = Function(sNom) GetType(FileDialog).GetField(sNom, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dlgFichier())
+                   CType(champ("fileNameComboBox"), ComboBox).Text = sChemin
+                   CType(champ("openSaveButton"), Button).PerformClick()
+               End Sub
+    End Function
+
     ''' <summary>Fait tourner la boucle de messages jusqu'à ce que la condition soit vraie.</summary>
     Public Shared Sub Attendre(ByVal condition As Func(Of Boolean), Optional ByVal iSecondes As Integer = 20)
         Dim dFin As Date = Now.AddSeconds(iSecondes)
