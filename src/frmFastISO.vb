@@ -44,12 +44,12 @@ Public Class frmFastISO
 
     Private Sub mnuGravISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGravISO.Click
         MontrerFiche(New frmGravISO)
-        If sProgrammeGravISO <> "" Then txtProgrammeISO.SelectedText = sProgrammeGravISO
+        If sProgrammeGravISO <> "" Then InsererAuCurseur(sProgrammeGravISO)
     End Sub
 
     Private Sub mnuTailleISO_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTailleISO.Click
         MontrerFiche(New frmTailleISO)
-        If sProgrammeTailleISO <> "" Then txtProgrammeISO.SelectedText = sProgrammeTailleISO
+        If sProgrammeTailleISO <> "" Then InsererAuCurseur(sProgrammeTailleISO)
     End Sub
 
     Private Sub mnuOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOptions.Click
@@ -127,7 +127,17 @@ Public Class frmFastISO
             If sValeur <> "" Then sBloc = sBloc & " (" & sValeur & ")"
         End If
         If blnForcerMajuscules Then sBloc = UCase(sBloc)
-        txtProgrammeISO.SelectedText = sBloc & sCRLF
+        InsererAuCurseur(sBloc & sCRLF)
+    End Sub
+
+    ''' <summary>
+    ''' Insère le texte au curseur de l'éditeur, sans remplacer le texte sélectionné (l'éditeur
+    ''' sélectionne tout quand il prend le focus).
+    ''' </summary>
+    Private Sub InsererAuCurseur(ByVal sTexte As String)
+        Dim iCurseur As Integer = txtProgrammeISO.SelectionStart
+        txtProgrammeISO.Text = txtProgrammeISO.Text.Insert(iCurseur, sTexte)
+        txtProgrammeISO.SelectionStart = iCurseur + Len(sTexte)
     End Sub
 
     Private Function SaisirValeur(ByVal sMessage As String) As String

@@ -70,7 +70,8 @@ Partial Class frmFastSaisieValeur
         '
         Me.AcceptButton = Me.btnSaisie
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(368, 170)
+        ' 20 de plus en hauteur : sous Mono, une fiche sans ControlBox en perd 20 et cachait le lien d'aide
+        Me.ClientSize = New System.Drawing.Size(368, 190)
         Me.ControlBox = False
         Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.btnAnnuler, Me.llLienAide, Me.tbSaisie, Me.lblSaisie, Me.btnSaisie})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow

@@ -7,7 +7,9 @@ Public Class TailleISOTests
     <Fact>
     Public Sub PignonDe20DentsCollePuisQuitte()
         Dim fmFastISO As frmFastISO = DemarrageTests.OuvrirFastISO()
-        fmFastISO.txtProgrammeISO.Text = ""
+        ' l'éditeur sélectionne tout en prenant le focus : le collage s'insère au curseur
+        fmFastISO.txtProgrammeISO.Text = "(DEBUT)" & vbCrLf
+        fmFastISO.txtProgrammeISO.SelectAll()
         Dim sProgramme As String = ""
         Using New Dialogues(Sub(f)
                                 Taille(f).tbZ.Text = "20"
@@ -22,7 +24,7 @@ Public Class TailleISOTests
         Assert.Equal(20, Text.RegularExpressions.Regex.Matches(sProgramme, "\(DENT \d+\)").Count)
         Assert.Contains("(DENT 20)", sProgramme)
         Assert.EndsWith("(Fin de la denture)" & vbCrLf, sProgramme)
-        Assert.Equal(sProgramme, fmFastISO.txtProgrammeISO.Text)
+        Assert.Equal(sProgramme & "(DEBUT)" & vbCrLf, fmFastISO.txtProgrammeISO.Text)
         fmFastISO.Close()
     End Sub
 
