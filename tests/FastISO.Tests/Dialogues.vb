@@ -10,6 +10,7 @@ Public Class Dialogues
     Private ReadOnly qReponses As New Queue(Of Action(Of Form))
     Private ReadOnly lstTraitees As New List(Of Form)
     Public ReadOnly sMessages As New List(Of String)
+    Private exErreur As Exception
 
     Public Sub New(ByVal ParamArray reponses() As Action(Of Form))
         For Each reponse As Action(Of Form) In reponses
@@ -27,9 +28,17 @@ Public Class Dialogues
         lstTraitees.Add(fmModale)
         Dim sTexte As Object = fmModale.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         If sTexte IsNot Nothing Then sMessages.Add(CStr(sTexte.GetValue(fmModale)))
-        Dim reponse As Action(Of Form) = If(qReponses.Count > 0, qReponses.Dequeue(), Sub(f) f.DialogResult = DialogResult.Cancel)
-        ' la réponse passe après ce Tick, pour que les fenêtres qu'elle ouvre aient les leurs
-        fmModale.BeginInvoke(reponse, fmModale)
+        Dim reponse As Action(Of Form) = If(qReponses.Count > 0 And exErreur Is Nothing, qReponses.Dequeue(), Sub(f) f.DialogResult = DialogResult.Cancel)
+        ' la réponse passe après ce Tick, pour que les fenêtres qu'elle ouvre aient les leurs ;
+        ' une réponse qui échoue annule sa fenêtre et les suivantes, et le test échoue
+        fmModale.BeginInvoke(Sub()
+                                 Try
+                                     reponse(fmModale)
+                                 Catch ex As Exception
+                                     exErreur = ex
+                                     fmModale.DialogResult = DialogResult.Cancel
+                                 End Try
+                             End Sub)
     End Sub
 
     ''' <summary>Réponse à une MessageBox : le bouton donné.</summary>
@@ -66,5 +75,6 @@ Public Class Dialogues
     Public Sub Dispose() Implements IDisposable.Dispose
         tmrReponse.Stop()
         tmrReponse.Dispose()
+        If exErreur IsNot Nothing Then Throw New Exception("Réponse à une fenêtre modale en échec", exErreur)
     End Sub
 End Class
