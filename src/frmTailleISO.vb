@@ -19,9 +19,10 @@ Public Class frmTailleISO
         ' program.
         sProgrammeTailleISO = "" 'Déclaration d'une string qui accueillera la string servant à coller le programme de taillage dans FastISO.
         cmbModule.Text = "1"
-        ' The PictureBox does not keep drawings made through this object. Anything that repaints
-        ' the box erases the figure until Tailler runs again.
-        g = Me.pbGraphique.CreateGraphics
+        ' This object draws into the PictureBox's Image, a bitmap of the box's own size, so the box
+        ' keeps the figure through its repaints.
+        Me.pbGraphique.Image = New Bitmap(Me.pbGraphique.Width, Me.pbGraphique.Height)
+        g = Graphics.FromImage(Me.pbGraphique.Image)
     End Sub
 
     Private Sub btnTailler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTailler.Click
@@ -631,6 +632,7 @@ Public Class frmTailleISO
             ' Appended after the header written when Tailler started.
             .Text = .Text & strChaineCodeSortie 'On affiche la chaine de caractère dans le designer.
         End With
+        Me.pbGraphique.Refresh()
     End Sub
     ''' <summary>
     ''' Finds a fillet circle for the involute point B at parameter sngHdepart. The chord from B to

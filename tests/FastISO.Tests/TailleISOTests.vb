@@ -10,12 +10,19 @@ Public Class TailleISOTests
         ' l'éditeur sélectionne tout en prenant le focus : le collage s'insère au curseur
         fmFastISO.txtProgrammeISO.Text = "(DEBUT)" & vbCrLf
         fmFastISO.txtProgrammeISO.SelectAll()
-        Dim sProgramme As String = ""
+        Dim sProgramme As String = "", lstCouleurs As New List(Of Integer)
         Using New Dialogues(Sub(f)
                                 Taille(f).tbZ.Text = "20"
                                 Taille(f).cmbModule.Text = "1"
                                 Taille(f).btnTailler.PerformClick()
                                 sProgramme = Taille(f).rtxtProgrammeTaillage.Text
+                                ' le dessin reste dans l'image de la PictureBox
+                                Dim bmpDessin As Drawing.Bitmap = CType(Taille(f).pbGraphique.Image, Drawing.Bitmap)
+                                For x As Integer = 0 To bmpDessin.Width - 1
+                                    For y As Integer = 0 To bmpDessin.Height - 1
+                                        lstCouleurs.Add(bmpDessin.GetPixel(x, y).ToArgb())
+                                    Next
+                                Next
                                 Taille(f).btnCollerDansFastISO.PerformClick()
                             End Sub)
             fmFastISO.mnuTailleISO.PerformClick()
@@ -24,6 +31,8 @@ Public Class TailleISOTests
         Assert.Equal(20, Text.RegularExpressions.Regex.Matches(sProgramme, "\(DENT \d+\)").Count)
         Assert.Contains("(DENT 20)", sProgramme)
         Assert.EndsWith("(Fin de la denture)" & vbCrLf, sProgramme)
+        Assert.Contains(Drawing.Color.Red.ToArgb(), lstCouleurs)
+        Assert.Contains(Drawing.Color.Blue.ToArgb(), lstCouleurs)
         Assert.Equal(sProgramme & "(DEBUT)" & vbCrLf, fmFastISO.txtProgrammeISO.Text)
         fmFastISO.Close()
     End Sub
