@@ -185,7 +185,7 @@ Public Class frmFastVerif
         Dim positionfin, position As Integer
         Dim position_to_check As Integer
         Dim indicegauche As Integer
-        Dim indicedroit, indice As Integer
+        Dim indicedroit, indice, indice_si As Integer
         Dim nb_chercher, nb_trouver As Integer
         Dim tab_trouver2(20) As String
         '*****************************************************
@@ -385,6 +385,7 @@ Public Class frmFastVerif
                             indicegauche = 0
                             If InStr(tab_regles(l, 1), ",") = 0 Then 'le si ne contient pas plusieurs arguments
                                 indicegauche = 1
+                                tab_si(1) = tab_regles(l, 1)
                             Else
                                 indicedroit = 1
                                 Do
@@ -398,13 +399,15 @@ Public Class frmFastVerif
                                 Loop Until indice >= Len(tab_regles(l, 1))
                             End If
 
+                            ' Chaque fonction du SI est cherchée à son tour dans le programme.
+                            For indice_si = 1 To indicegauche
                             position = 0
                             Do
 
                                 ' Each pass looks for the next occurrence one character after the
                                 ' previous one, so every occurrence is checked and reported on its
                                 ' own.
-                                position = InStr(position + 1, ChaineTemp, tab_regles(l, 1))
+                                position = InStr(position + 1, ChaineTemp, tab_si(indice_si))
                                 If position <> 0 Then
                                     If position = 1 Then
                                         cmnt_si = ""
@@ -458,7 +461,7 @@ Public Class frmFastVerif
                                             ' The SI must end on the last character of the text.
                                             ' Example: with a length of 50, a 3-character SI at 48
                                             ' passes.
-                                            If (position + Len(tab_regles(l, 1)) - 1) = Len(ChaineTemp) Then
+                                            If (position + Len(tab_si(indice_si)) - 1) = Len(ChaineTemp) Then
                                                 'GOOD le SI ne doit être suivit d'aucune instructon
                                                 erreur = 0
 
@@ -542,12 +545,13 @@ Public Class frmFastVerif
                                     ' One error is counted per failing occurrence, and the flag is
                                     ' reset so the next occurrence starts clean.
                                     If erreur = 1 Then
-                                        Call ErreurIso(l, cmnt_si, tab_regles(l, 1), tab_regles(l, 2), tab_regles(l, 3), tab_regles(l, 4), tab_regles(l, 5), tab_regles(l, 6), tab_regles(l, 7))
+                                        Call ErreurIso(l, cmnt_si, tab_si(indice_si), tab_regles(l, 2), tab_regles(l, 3), tab_regles(l, 4), tab_regles(l, 5), tab_regles(l, 6), tab_regles(l, 7))
                                         num_erreur = num_erreur + 1
                                         erreur = 0
                                     End If
                                 End If
                             Loop Until position = 0
+                            Next indice_si
                         Loop Until l = total_regles
 
                         '*********************************
@@ -666,7 +670,6 @@ Public Class frmFastVerif
     ''' dashes. The comment columns begin with their space, so they follow the names directly.
     ''' </summary>
     Private Sub ErreurIso(ByVal iNumRegle As Integer, ByVal sBloc As String, ByVal sSi As String, ByVal sCommentaireSi As String, ByVal sAvAp As String, ByVal sTrouver As String, ByVal sCommentaireTrouver As String, ByVal sAvAp2 As String, ByVal sInstAvAp2 As String)
-        Dim i As Integer
         Dim ChainetTemp As String
         ChainetTemp = " Erreur trouvée dans le programme ISO "
         ChainetTemp = ChainetTemp & "avec la règle N° " & iNumRegle & " :"
@@ -719,11 +722,7 @@ Public Class frmFastVerif
         If txtResultatVerif.Text = "" Then
             txtResultatVerif.Text = ChainetTemp
         Else
-            txtResultatVerif.Text = txtResultatVerif.Text & sCRLF
-            For i = 1 To 200
-                txtResultatVerif.Text = txtResultatVerif.Text & "-"
-            Next i
-            txtResultatVerif.Text = txtResultatVerif.Text & sCRLF & ChainetTemp
+            txtResultatVerif.Text = txtResultatVerif.Text & sCRLF & StrDup(200, "-") & sCRLF & ChainetTemp
         End If
     End Sub
 

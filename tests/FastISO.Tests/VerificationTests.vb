@@ -4,9 +4,13 @@ Public Class VerificationTests
         Return CType(fm, frmFastVerif)
     End Function
 
-    ''' <summary>Vérifie le programme dans frmFastVerif ouverte par le menu Vérifier...</summary>
-    Private Shared Function Verifier(ByVal sProgramme As String, ByRef sResultat As String, ByVal ParamArray messages() As Action(Of Form)) As Dialogues
+    ''' <summary>
+    ''' Vérifie le programme dans frmFastVerif ouverte par le menu Vérifier..., selon les règles
+    ''' de la Fraiseuse ou, si sRegles est donné, celles d'une machine de test.
+    ''' </summary>
+    Private Shared Function Verifier(ByVal sRegles As String, ByVal sProgramme As String, ByRef sResultat As String, ByVal ParamArray messages() As Action(Of Form)) As Dialogues
         Dim fmFastISO As frmFastISO = DemarrageTests.OuvrirFastISO()
+        If sRegles IsNot Nothing Then MachineDeTest(sRegles)
         Dim sAction As String = "", sTexte As String = ""
         fmFastISO.txtProgrammeISO.Text = sProgramme
         Dim lstReponses As New List(Of Action(Of Form))
@@ -29,33 +33,44 @@ Public Class VerificationTests
     <Fact>
     Public Sub DeuxReglesEnfreintesPuisProgrammeCorrect()
         Dim sResultat As String = ""
-        Verifier("N10 S1000 M3" & vbCrLf & "N20 G41 X5" & vbCrLf & "N30 G2 X20 Y20 R10" & vbCrLf & "N40 M30", sResultat)
+        Verifier(Nothing, "N10 S1000 M3" & vbCrLf & "N20 G41 X5" & vbCrLf & "N30 G2 X20 Y20 R10" & vbCrLf & "N40 M30", sResultat)
         Assert.StartsWith("Vérification terminée : 2 erreurs détectées." & vbLf, sResultat)
         Assert.Contains("Il doit y avoir après la fonction G41 (correction de rayon à gauche) située au bloc N20 une fonction G40 (annulation de la correction de rayon)", sResultat)
         Assert.Contains("Il doit y avoir avant la fonction G2 (interpolation circulaire sens horaire) située au bloc N30 une fonction G17 (choix du plan XY)", sResultat)
+        Assert.Contains("(annulation de la correction de rayon)" & vbCrLf & StrDup(200, "-") & vbCrLf & " Erreur trouvée", sResultat)
 
-        Verifier("N10 G17 G90 S1000 M3" & vbCrLf & "N20 G42 G1 X10 Y10 F100" & vbCrLf & "N30 G2 X20 Y20 R10 (ARC)" & vbCrLf & "N40 G40 G0 Z10" & vbCrLf & "N50 M5" & vbCrLf & "N60 M30", sResultat)
+        Verifier(Nothing, "N10 G17 G90 S1000 M3" & vbCrLf & "N20 G42 G1 X10 Y10 F100" & vbCrLf & "N30 G2 X20 Y20 R10 (ARC)" & vbCrLf & "N40 G40 G0 Z10" & vbCrLf & "N50 M5" & vbCrLf & "N60 M30", sResultat)
         Assert.Equal("Vérification terminée : pas d'erreur détectée." & vbLf, sResultat)
+    End Sub
+
+    <Fact>
+    Public Sub SiDePlusieursFonctions()
+        Dim sResultat As String = ""
+        Verifier("SI G41,G42 (correction de rayon)" & vbCrLf & "CHERCHER APRES" & vbCrLf & "TROUVER G40 (annulation)" & vbCrLf & "-",
+                 "N10 G41 X5" & vbCrLf & "N20 G40" & vbCrLf & "N30 G42 X5" & vbCrLf & "N40 G41 Y2" & vbCrLf & "N50 M30", sResultat)
+        Assert.StartsWith("Vérification terminée : 2 erreurs détectées." & vbLf, sResultat)
+        Assert.Contains("Il doit y avoir après la fonction G41 (correction de rayon) située au bloc N40 une fonction G40 (annulation)", sResultat)
+        Assert.Contains("Il doit y avoir après la fonction G42 (correction de rayon) située au bloc N30 une fonction G40 (annulation)", sResultat)
     End Sub
 
     <Fact>
     Public Sub QuatriemeLigneDeLaRegle()
         Dim sResultat As String = ""
-        Verifier("N10 G42 X5 N20 M30 N30 G40", sResultat)
+        Verifier(Nothing, "N10 G42 X5 N20 M30 N30 G40", sResultat)
         Assert.Contains("une fonction G40 (annulation de la correction de rayon) placée avant la fonction M30 qui suit le G42.", sResultat)
     End Sub
 
     <Fact>
     Public Sub CorrespondanceEnFinDeProgramme()
         Dim sResultat As String = ""
-        Verifier("N10 G41 X5 N20 G1 X10 N30 G40", sResultat)
+        Verifier(Nothing, "N10 G41 X5 N20 G1 X10 N30 G40", sResultat)
         Assert.Equal("Vérification terminée : pas d'erreur détectée." & vbLf, sResultat)
     End Sub
 
     <Fact>
     Public Sub ParentheseOuverteEnDernier()
         Dim sResultat As String = ""
-        Dim dlg As Dialogues = Verifier("N10 G41 X5 N20 G40 (", sResultat, Dialogues.Bouton(DialogResult.OK))
+        Dim dlg As Dialogues = Verifier(Nothing, "N10 G41 X5 N20 G40 (", sResultat, Dialogues.Bouton(DialogResult.OK))
         Assert.StartsWith("Le programme ISO à vérifier comporte un", dlg.sMessages.Single())
     End Sub
 
