@@ -33,6 +33,7 @@ Public Class frmFastMac
             ' Drops the first character of the file's first line; the rest is shown as the machine
             ' name.
             lbMachines.Items.Add(Mid(FichierMachine.ReadLine(), 2))
+            FichierMachine.Close()
             lbFichiers.Items.Add(sFMC)
             AuMoins1Machine = True
         Next

@@ -150,6 +150,8 @@ Public Class frmFastOptions
         iPasRenumerotation = iANCIENPasRenumerotation
         sngXDepartSimulation = sngANCIENXDepartSimulation
         sngYDepartSimulation = sngANCIENYDepartSimulation
+        ' les contrôles reprennent les valeurs rétablies, pour la fiche montrée de nouveau
+        frmFastOptions_Load(sender, e)
         Me.Hide()
 
     End Sub

@@ -687,6 +687,7 @@ Public Class frmGravISO
                         ErreurMessage = ErreurMessage & LigneIsoLettre
                         ErreurMessage = ErreurMessage & sCRLF
                         ErreurMessage = ErreurMessage & "------------------------------------------------------------------------"
+                        ErreurMessage = ErreurMessage & sCRLF
                         ' The ruler covers 50 columns. Positions past 50 have no mark.
                         ErreurMessage = ErreurMessage & "12345678901234567890123456789012345678901234567890"
                         ErreurMessage = ErreurMessage & sCRLF

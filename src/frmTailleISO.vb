@@ -76,10 +76,10 @@ Public Class frmTailleISO
         StockModules(44) = 0.1
 
 
-        ' Val always reads a dot as the decimal separator and stops at the first other character,
-        ' so "5,5" is read as 5. Both sides of the comparison below are Singles rounded the same
+        ' Val reads only a dot as the decimal separator, so a decimal comma is turned into a dot
+        ' first: "5,5" gives 5.5. Both sides of the comparison below are Singles rounded the same
         ' way, so exact equality matches values such as 0.9.
-        sngModule = CType(Val(cmbModule.Text), Single)     'Caractérise le pas de la vis de tailleISO.
+        sngModule = CType(Val(Replace(cmbModule.Text, ",", ".")), Single)     'Caractérise le pas de la vis de tailleISO.
         ' Converting to Integer rounds halves to even: "8.5" gives 8 and "9.5" gives 10. Empty
         ' text gives 0 and is rejected.
         iNbDents = CType(Val(tbZ.Text), Integer)
@@ -593,6 +593,14 @@ Public Class frmTailleISO
                 sngXBaseSym = CType(Sqrt(sngXBase ^ 2 + sngYBase ^ 2) * Cos(sngAlphaBase), Single)
                 sngYBaseSym = CType(Sqrt(sngXBase ^ 2 + sngYBase ^ 2) * Sin(sngAlphaBase), Single)
 
+                ' The left flank stops one step above the fillet's start point, so the tool goes
+                ' there before the fillet arc.
+                If cbNumBlocs.Checked Then
+                    strChaineCodeSortie &= ("N" & LTrim(Str(iNumBloc)) & " ")
+                End If
+                strChaineCodeSortie &= ("G1 X" & LTrim(Replace(Format(sngXBase, "##0.000"), ",", ".")) & " Y" & LTrim(Replace(Format(sngYBase, "##0.000"), ",", ".")) & sCRLF)
+                iNumBloc += iIncrement
+
                 'DÉPLACEMENT SUR LE RAYON DE RACCORDEMENT EN ALLANT VERS LE PIED DE LA DENT
                 TracerArcCercleSensTrigo(g, Sngx0, Sngy0, sngXBase, sngYBase, sngXRaccordPied, sngYRaccordPied, sngXCR, sngYCR)
                 If cbNumBlocs.Checked Then
@@ -748,6 +756,7 @@ Public Class frmTailleISO
         pnArc = New Pen(Color.Red, 2)
 
         g.DrawArc(pnArc, sngX0 + (sngI - sngRayon / 2) * sngEchelle, sngY0 + (sngJ - sngRayon / 2) * sngEchelle, sngRayon * sngEchelle, sngRayon * sngEchelle, sngAlpha2, sngAngleBalayage)
+        pnArc.Dispose()
 
 
     End Sub
@@ -767,6 +776,7 @@ Public Class frmTailleISO
 
         pnArc = New Pen(Color.Red, 2)
         g.DrawArc(pnArc, sngX0 + (sngI - sngRayon / 2) * sngEchelle, sngY0 + (sngJ - sngRayon / 2) * sngEchelle, sngRayon * sngEchelle, sngRayon * sngEchelle, sngAlpha1, sngAngleBalayage)
+        pnArc.Dispose()
 
     End Sub
     ''' <summary>
@@ -777,6 +787,7 @@ Public Class frmTailleISO
         pnSegment = New Pen(Color.Red, 2)
 
         g.DrawLine(pnSegment, sngX0 + sngX1 * sngEchelle, sngY0 + sngY1 * sngEchelle, sngX0 + sngX2 * sngEchelle, sngY0 + sngY2 * sngEchelle)
+        pnSegment.Dispose()
     End Sub
 
 

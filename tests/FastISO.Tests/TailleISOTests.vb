@@ -10,8 +10,13 @@ Public Class TailleISOTests
         ' l'éditeur sélectionne tout en prenant le focus : le collage s'insère au curseur
         fmFastISO.txtProgrammeISO.Text = "(DEBUT)" & vbCrLf
         fmFastISO.txtProgrammeISO.SelectAll()
-        Dim sProgramme As String = "", lstCouleurs As New List(Of Integer)
+        Dim sProgramme As String = "", sProgramme50 As String = "", lstCouleurs As New List(Of Integer)
         Using New Dialogues(Sub(f)
+                                ' module à virgule décimale ; à 50 dents, le raccord est cherché pas à pas
+                                Taille(f).tbZ.Text = "50"
+                                Taille(f).cmbModule.Text = "2,5"
+                                Taille(f).btnTailler.PerformClick()
+                                sProgramme50 = Taille(f).rtxtProgrammeTaillage.Text
                                 Taille(f).tbZ.Text = "20"
                                 Taille(f).cmbModule.Text = "1"
                                 Taille(f).btnTailler.PerformClick()
@@ -34,8 +39,27 @@ Public Class TailleISOTests
         Assert.Contains(Drawing.Color.Red.ToArgb(), lstCouleurs)
         Assert.Contains(Drawing.Color.Blue.ToArgb(), lstCouleurs)
         Assert.Equal(sProgramme & "(DEBUT)" & vbCrLf, fmFastISO.txtProgrammeISO.Text)
+        Assert.StartsWith("( 50 dents, module  2.5.)", sProgramme50)
+        Assert.InRange(EcartDesRaccords(sProgramme50), 0, 0.002)
         fmFastISO.Close()
     End Sub
+
+    ''' <summary>
+    ''' Plus grand écart, dent par dent, entre le rayon du raccord droit pris à son départ (le point
+    ''' atteint par le bloc précédent) et celui du raccord gauche, son symétrique, pris à son arrivée.
+    ''' </summary>
+    Private Shared Function EcartDesRaccords(ByVal sProgramme As String) As Double
+        Dim dX, dY, dRayonDroit, dEcart As Double
+        For Each m As Text.RegularExpressions.Match In Text.RegularExpressions.Regex.Matches(sProgramme, "G\d X([-\d.]+) Y([-\d.]+)(?: I([-\d.]+) J([-\d.]+) ?\(CR (droit|gauche)\))?")
+            If m.Groups(5).Value = "droit" Then
+                dRayonDroit = Math.Sqrt((dX - Val(m.Groups(3).Value)) ^ 2 + (dY - Val(m.Groups(4).Value)) ^ 2)
+            ElseIf m.Groups(5).Value = "gauche" Then
+                dEcart = Math.Max(dEcart, Math.Abs(dRayonDroit - Math.Sqrt((Val(m.Groups(1).Value) - Val(m.Groups(3).Value)) ^ 2 + (Val(m.Groups(2).Value) - Val(m.Groups(4).Value)) ^ 2)))
+            End If
+            dX = Val(m.Groups(1).Value) : dY = Val(m.Groups(2).Value)
+        Next
+        Return dEcart
+    End Function
 
     <Fact>
     Public Sub DentsEtModuleRefusesPuisConfirmationDeSortie()
