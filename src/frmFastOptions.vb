@@ -116,16 +116,16 @@ Public Class frmFastOptions
             MessageBox.Show("Le pas de renumérotation doit être compris entre 1 et 100. Ce pas va être rétabli à la valeur 10.", "Erreur sur le pas", MessageBoxButtons.OK, MessageBoxIcon.Error)
             tbPas.Text = "10"
             ' The box and the global both go back to 10, so a reopened form shows the step in use.
-            ' X and Y below get no range check: Val turns unreadable text into 0 and reads only a
-            ' period as decimal point, so "12,5" gives 12.
+            ' X and Y below get no range check: Val turns unreadable text into 0. A decimal comma is
+            ' turned into the period that Val reads, so "12,5" gives 12.5.
             iPasRenumerotation = 10
         End If
 
         ' X de départ de la simulation
-        sngXDepartSimulation = Val(txtXdepart.Text)
+        sngXDepartSimulation = Val(Replace(txtXdepart.Text, ",", "."))
 
         ' Y de départ de la simulation
-        sngYDepartSimulation = Val(txtYdepart.Text)
+        sngYDepartSimulation = Val(Replace(txtYdepart.Text, ",", "."))
 
         '----------------------------------------------------------------------------
         ' cacher la fiche d'options

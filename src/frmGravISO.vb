@@ -91,7 +91,7 @@ Public Class frmGravISO
         ' INITIALISATION DU TEST DE SAISIE POUR LA NOUVELLE ECHELLE
         Dim sngNouvelleEchelle As Single
         ' SAISIE DE L'ECHELLE
-        sngNouvelleEchelle = Val(InputBox("Donner la nouvelle valeur de l'échelle (en millimètres) : ", "Echelle"))
+        sngNouvelleEchelle = Val(Replace(InputBox("Donner la nouvelle valeur de l'échelle (en millimètres) : ", "Echelle"), ",", "."))
         ' Val returns 0 for empty, cancelled or non-numeric input, so these are refused along with
         ' negative values.
         If sngNouvelleEchelle > 0 Then                          ' TEST DE VALEUR
@@ -213,15 +213,15 @@ Public Class frmGravISO
                     sTexte = txtTexteAGraver.Text
                     ' PARAMETRES DE LA GRAVURE
                     ' ----------------------------------------------------------------------
-                    Xdep = Val(txtX.Text)
+                    Xdep = Val(Replace(txtX.Text, ",", "."))
                     txtX.Text = Str(Xdep)
-                    Ydep = Val(txtY.Text)
+                    Ydep = Val(Replace(txtY.Text, ",", "."))
                     txtY.Text = Str(Ydep)
-                    Z = Val(txtZ.Text)
+                    Z = Val(Replace(txtZ.Text, ",", "."))
                     txtZ.Text = Str(Z)
-                    sngProfondeurGravure = Val(txtProfondeurGravure.Text)
+                    sngProfondeurGravure = Val(Replace(txtProfondeurGravure.Text, ",", "."))
                     txtProfondeurGravure.Text = Str(sngProfondeurGravure)
-                    sngZPlanRemontee = Val(txtZPlanRemontee.Text)
+                    sngZPlanRemontee = Val(Replace(txtZPlanRemontee.Text, ",", "."))
                     txtZPlanRemontee.Text = Str(sngZPlanRemontee)
                     ' INITIALISATION DE L'ECARTEMENT ENTRE LES LETTRES
                     sngEcartement = sngLargeurCaractere_mm + sngIntervalleCaractere_mm

@@ -65,12 +65,15 @@ Public Class GravISOTests
 
     <Fact>
     Public Sub DecalagesEtEchelle()
-        ' un décalage pour tout le texte : la deuxième lettre est décalée de l'écartement
+        ' un décalage pour tout le texte : la deuxième lettre est décalée de l'écartement ; une
+        ' profondeur à virgule décimale
         Dim sProgramme As String = Graver("AB", Sub(g)
                                                     g.txtX.Text = "10"
+                                                    g.txtProfondeurGravure.Text = "0,2"
                                                     g.rbDecalageTexte.Checked = True
                                                 End Sub)
         Assert.Contains("( DECALAGE D ORIGINE )" & vbCrLf & "N40 G59 X10 Y0", sProgramme)
+        Assert.Contains("G1 Z" & LTrim(Str(-0.2F)) & vbCrLf, sProgramme)
         Assert.Contains("( B )" & vbCrLf & "N140 G1 X6 Y0", sProgramme)
         ' sans décalage programmé : écartement et point de départ s'ajoutent
         sProgramme = Graver("AB", Sub(g)
@@ -79,11 +82,11 @@ Public Class GravISOTests
                                   End Sub)
         Assert.DoesNotContain("G59", sProgramme)
         Assert.Contains("( B )" & vbCrLf & "N130 G1 X16 Y0", sProgramme)
-        ' une échelle de 2 double les coordonnées et l'écartement ; un arc garde son sens
-        sProgramme = Graver("AO", Sub(g) g.btnChangerEchelle.PerformClick(), Dialogues.Saisie("2"))
-        Assert.Contains("N70 G1 X4 Y12", sProgramme)
-        Assert.Contains("G59 X12 Y0", sProgramme)
-        Assert.Contains("G2 X8 Y8 R4", sProgramme)
+        ' une échelle de 1,5 multiplie les coordonnées et l'écartement ; un arc garde son sens
+        sProgramme = Graver("AO", Sub(g) g.btnChangerEchelle.PerformClick(), Dialogues.Saisie("1,5"))
+        Assert.Contains("N70 G1 X3 Y9", sProgramme)
+        Assert.Contains("G59 X9 Y0", sProgramme)
+        Assert.Contains("G2 X6 Y6 R3", sProgramme)
     End Sub
 
     <Fact>

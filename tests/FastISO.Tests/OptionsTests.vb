@@ -13,6 +13,7 @@ Public Class OptionsTests
                                 Options(f).cbDemandeNomPoint.Checked = True
                                 Options(f).tbPas.Text = "25"
                                 Options(f).txtXdepart.Text = "12.5"
+                                Options(f).txtYdepart.Text = "7,5"
                                 Options(f).btnOk.PerformClick()
                             End Sub)
             fmFastISO.mnuOptions.PerformClick()
@@ -20,6 +21,7 @@ Public Class OptionsTests
         Assert.True(blnForcerMajuscules And blnDemandeNomPoint)
         Assert.Equal(25, iPasRenumerotation)
         Assert.Equal(12.5F, sngXDepartSimulation)
+        Assert.Equal(7.5F, sngYDepartSimulation)
         Assert.Equal(CharacterCasing.Upper, fmFastISO.txtProgrammeISO.CharacterCasing)
 
         ' rouverte, la fiche montre les valeurs gardées ; Annuler remet celles qu'elle a trouvées
