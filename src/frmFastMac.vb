@@ -49,10 +49,7 @@ Public Class frmFastMac
         ChoixMachine()
     End Sub
 
-    ''' <summary>
-    ''' Despite its name, this handles DoubleClick.
-    ''' </summary>
-    Private Sub lbMachines_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbMachines.DoubleClick
+    Private Sub lbMachines_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbMachines.DoubleClick
         ChoixMachine()
     End Sub
 
