@@ -18,7 +18,7 @@ Partial Public Class frmTailleISO
     'Requise par le Concepteur Windows Form
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents gbPoliceCaracteres As System.Windows.Forms.GroupBox
+    Friend WithEvents gbDenture As System.Windows.Forms.GroupBox
     Friend WithEvents gbParametres As System.Windows.Forms.GroupBox
     Friend WithEvents txtY As System.Windows.Forms.TextBox
     Friend WithEvents lblY As System.Windows.Forms.Label
@@ -41,7 +41,7 @@ Partial Public Class frmTailleISO
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.gbPoliceCaracteres = New System.Windows.Forms.GroupBox
+        Me.gbDenture = New System.Windows.Forms.GroupBox
         Me.cmbModule = New System.Windows.Forms.ComboBox
         Me.tbZ = New System.Windows.Forms.TextBox
         Me.lblNombreDents = New System.Windows.Forms.Label
@@ -58,23 +58,23 @@ Partial Public Class frmTailleISO
         Me.pbGraphique = New System.Windows.Forms.PictureBox
         Me.rtxtProgrammeTaillage = New System.Windows.Forms.RichTextBox
         Me.cbNumBlocs = New System.Windows.Forms.CheckBox
-        Me.gbPoliceCaracteres.SuspendLayout()
+        Me.gbDenture.SuspendLayout()
         Me.gbParametres.SuspendLayout()
         CType(Me.pbGraphique, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'gbPoliceCaracteres
+        'gbDenture
         '
-        Me.gbPoliceCaracteres.Controls.Add(Me.cmbModule)
-        Me.gbPoliceCaracteres.Controls.Add(Me.tbZ)
-        Me.gbPoliceCaracteres.Controls.Add(Me.lblNombreDents)
-        Me.gbPoliceCaracteres.Controls.Add(Me.lblModule)
-        Me.gbPoliceCaracteres.Location = New System.Drawing.Point(8, 8)
-        Me.gbPoliceCaracteres.Name = "gbPoliceCaracteres"
-        Me.gbPoliceCaracteres.Size = New System.Drawing.Size(200, 80)
-        Me.gbPoliceCaracteres.TabIndex = 0
-        Me.gbPoliceCaracteres.TabStop = False
-        Me.gbPoliceCaracteres.Text = "Définition de la denture à réaliser"
+        Me.gbDenture.Controls.Add(Me.cmbModule)
+        Me.gbDenture.Controls.Add(Me.tbZ)
+        Me.gbDenture.Controls.Add(Me.lblNombreDents)
+        Me.gbDenture.Controls.Add(Me.lblModule)
+        Me.gbDenture.Location = New System.Drawing.Point(8, 8)
+        Me.gbDenture.Name = "gbDenture"
+        Me.gbDenture.Size = New System.Drawing.Size(200, 80)
+        Me.gbDenture.TabIndex = 0
+        Me.gbDenture.TabStop = False
+        Me.gbDenture.Text = "Définition de la denture à réaliser"
         '
         'cmbModule
         '
@@ -234,13 +234,13 @@ Partial Public Class frmTailleISO
         Me.Controls.Add(Me.btnCollerDansFastISO)
         Me.Controls.Add(Me.btnTailler)
         Me.Controls.Add(Me.gbParametres)
-        Me.Controls.Add(Me.gbPoliceCaracteres)
+        Me.Controls.Add(Me.gbDenture)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.Name = "frmTailleISO"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "TailleISO"
-        Me.gbPoliceCaracteres.ResumeLayout(False)
-        Me.gbPoliceCaracteres.PerformLayout()
+        Me.gbDenture.ResumeLayout(False)
+        Me.gbDenture.PerformLayout()
         Me.gbParametres.ResumeLayout(False)
         Me.gbParametres.PerformLayout()
         CType(Me.pbGraphique, System.ComponentModel.ISupportInitialize).EndInit()

@@ -176,13 +176,13 @@ Public Class frmTailleISO
         ' Angular tooth thickness on the pitch circle: (π·m/2)/(m·Z/2) = π/Z, so 0.1571 rad for Z
         ' = 20.
         sngAngleUnitaireEnRadians = CType(sngI / (sngDiamCrayonInitial / 2), Single)
-        Dim SngAngleLimiteSurDiamPied, SngAngleLimiteEnventailEnRad, angleLimite As Single
+        Dim SngAngleLimiteSurDiamPrimitif, SngAngleLimiteEnventailEnRad, angleLimite As Single
         ' Involute function of the angle whose cosine is base/pitch diameter, that is 20°: tan -
         ' angle ≈ 0.0149 rad. This is the flank's polar angle where it crosses the pitch circle.
-        SngAngleLimiteSurDiamPied = CType(Tan(Acos(sngDiamCrayon / sngDiamCrayonInitial)) - Acos(sngDiamCrayon / sngDiamCrayonInitial), Single)
+        SngAngleLimiteSurDiamPrimitif = CType(Tan(Acos(sngDiamCrayon / sngDiamCrayonInitial)) - Acos(sngDiamCrayon / sngDiamCrayonInitial), Single)
         ' Polar angle of the tooth's axis of symmetry, which all left-flank points are mirrored
         ' about. For m = 1 and Z = 20 it is 0.0149 + 0.0785 = 0.0934 rad.
-        angleLimite = SngAngleLimiteSurDiamPied + sngAngleUnitaireEnRadians / 2
+        angleLimite = SngAngleLimiteSurDiamPrimitif + sngAngleUnitaireEnRadians / 2
         ' Same involute function taken at the tip circle. For m = 1 and Z = 20: acos(18.794/22) =
         ' 0.5466 rad, which gives 0.0619 rad.
         SngAngleLimiteEnventailEnRad = CType(Tan(Acos(sngDiamCrayon / sngHautEnventail)) - Acos(sngDiamCrayon / sngHautEnventail), Single)
@@ -415,7 +415,7 @@ Public Class frmTailleISO
                 sngYTete = CType(sngXADroit * Sin(fAngleResultat) + sngYADroit * Cos(fAngleResultat), Single)
 
                 'Point sur le diamètre primitif.
-                sngOmegaA = SngAngleLimiteSurDiamPied
+                sngOmegaA = SngAngleLimiteSurDiamPrimitif
                 sngOmegaA = angleLimite + (angleLimite - sngOmegaA)
                 sngRayonCRRot = sngDiamCrayonInitial / 2
                 sngXADroit = CType(sngRayonCRRot * Cos(sngOmegaA), Single)
