@@ -132,15 +132,12 @@ Public Class frmGravISO
 
     Private Sub frmGravIso_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' TEST DE CONFIRMATION AVANT DE QUITTER
-        Dim sMsgBox As String
         ' This asks every time the form closes, including right after a paste. No is the default
         ' button.
-        sMsgBox = MessageBox.Show("Vous allez quitter GravIso et retourner dans FastISO. Si" & _
+        If MessageBox.Show("Vous allez quitter GravIso et retourner dans FastISO. Si" & _
         " vous n'avez pas collé le programme que vous venez éventuellement de faire dans" & _
         " GravIso, il sera perdu. Ok ?", "Sortie de GravIso", MessageBoxButtons.YesNo, _
-        MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
-        ' The comparison relies on DialogResult.No and vbNo having the same value, 7.
-        If sMsgBox = vbNo Then
+        MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
             e.Cancel = True         ' NE PAS QUITTER
         End If
     End Sub

@@ -117,13 +117,10 @@ Public Class frmTailleISO
     End Sub
 
     Private Sub frmTailleISO_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        Dim StrReponse As String
         'Si le cadre tableau est vide, cela ne sert à rien de demander une confirmation.
         If blnSortieSansColler And rtxtProgrammeTaillage.Text <> "" Then
-            StrReponse = CStr(MessageBox.Show("Vous allez quitter TailleIso et retourner dans FastISO" & sCRLF & "sans y avoir collé le programme généré." & sCRLF & "Le programme que vous venez de faire dans TailleISO sera perdu. Ok ?", "Sortie de TailleIso", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2))
-            ' CStr of the DialogResult gives its numeric value. 7 is DialogResult.No, the default
-            ' button, and cancels the close.
-            If CDbl(StrReponse) = 7 Then
+            ' Non, le bouton par défaut, annule la sortie.
+            If MessageBox.Show("Vous allez quitter TailleIso et retourner dans FastISO" & sCRLF & "sans y avoir collé le programme généré." & sCRLF & "Le programme que vous venez de faire dans TailleISO sera perdu. Ok ?", "Sortie de TailleIso", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                 e.Cancel = True
             End If
         End If
