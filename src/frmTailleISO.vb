@@ -172,7 +172,7 @@ Public Class frmTailleISO
         Dim sngAngleUnitaireEnRadians As Single
         ' Angular tooth thickness on the pitch circle: (π·m/2)/(m·Z/2) = π/Z, so 0.1571 rad for Z
         ' = 20.
-        sngAngleUnitaireEnRadians = CType(sngI / (sngDiamCrayonInitial / 2), Single)
+        sngAngleUnitaireEnRadians = sngI / (sngDiamCrayonInitial / 2)
         Dim SngAngleLimiteSurDiamPrimitif, SngAngleLimiteEnventailEnRad, angleLimite As Single
         ' Involute function of the angle whose cosine is base/pitch diameter, that is 20°: tan -
         ' angle ≈ 0.0149 rad. This is the flank's polar angle where it crosses the pitch circle.
@@ -327,7 +327,6 @@ Public Class frmTailleISO
             ' Mirror about the tooth axis: the polar angle ω becomes 2·angleLimite - ω, at the
             ' same radius.
             sngOmegaA = angleLimite + (angleLimite - sngOmegaA)
-            sngRayonCRRot = CType(sngRayonCRRot, Single)
 
 
             sngXADroit = CType(sngRayonCRRot * Cos(sngOmegaA), Single)
@@ -365,7 +364,6 @@ Public Class frmTailleISO
                 sngRayonCRRot = CType((sngDiamCrayon / (2 * Cos(Atan(sngAngle)))), Single)
                 'Symétrique de sngOmegaA par rapport à l'axe de la dent.
                 sngOmegaA = angleLimite + (angleLimite - sngOmegaA)
-                sngRayonCRRot = CType(sngRayonCRRot, Single)
 
                 sngXADroit = CType(sngRayonCRRot * Cos(sngOmegaA), Single)
 
@@ -747,7 +745,7 @@ Public Class frmTailleISO
         ' angles from point 2 up to point 1, which is clockwise from point 1 to point 2 in part
         ' coordinates, the same arc as the G2 block emitted with it.
         If sngAlpha2 > sngAlpha1 Then sngAlpha1 = sngAlpha1 + 360
-        sngAngleBalayage = Math.Abs(CType(sngAlpha2 - sngAlpha1, Single))
+        sngAngleBalayage = Math.Abs(sngAlpha2 - sngAlpha1)
 
 
         pnArc = New Pen(Color.Red, 2)
@@ -769,7 +767,7 @@ Public Class frmTailleISO
         ' Sweeps from point 1 up to point 2, counter-clockwise in part coordinates, matching the
         ' G3 block emitted with it.
         If (sngAlpha2 < sngAlpha1) Then sngAlpha2 = sngAlpha2 + 360
-        sngAngleBalayage = Math.Abs(CType(sngAlpha1 - sngAlpha2, Single))
+        sngAngleBalayage = Math.Abs(sngAlpha1 - sngAlpha2)
 
         pnArc = New Pen(Color.Red, 2)
         g.DrawArc(pnArc, sngX0 + (sngI - sngRayon / 2) * sngEchelle, sngY0 + (sngJ - sngRayon / 2) * sngEchelle, sngRayon * sngEchelle, sngRayon * sngEchelle, sngAlpha1, sngAngleBalayage)
@@ -796,11 +794,11 @@ Public Class frmTailleISO
         'Cette fct retourne une valeur allant de 2pi à 0 en radians.
         'Attention cette fonction n'est pas une fonction inverse de tan.
         If sngX2 = sngX1 And sngY2 = sngY1 Then
-            Arctan = CType(0, Single)
+            Arctan = 0
         ElseIf sngX2 = sngX1 Then
             Arctan = CType((Math.PI / 2), Single)
         ElseIf sngY2 = sngY1 Then
-            Arctan = CType(0, Single)
+            Arctan = 0
         ElseIf sngX2 > sngX1 And sngY2 > sngY1 Then
             Arctan = CType(Atan((sngY2 - sngY1) / (sngX2 - sngX1)), Single)
         ElseIf sngX2 < sngX1 And sngY2 > sngY1 Then
